@@ -1,0 +1,5 @@
+Public Class DataItem
+    Public Property Task As String
+    Public Property StartTime As DateTime
+    Public Property EndTime As DateTime
+End Class
