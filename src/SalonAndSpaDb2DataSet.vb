@@ -1,4 +1,4 @@
-Partial Public Class SalonAndSpaDb2DataSet
+Public Class SalonAndSpaDb2DataSet
     Inherits DataSet
 
     Public ReadOnly Property tblRoomOccupancy As New tblRoomOccupancyDataTable()

@@ -83,15 +83,16 @@ Public Class C1Chart
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
         MyBase.OnPaint(e)
         Dim G = e.Graphics, Plot = PlotRectangle, Axis = ChartArea.AxisY
+        Dim MinorPen As New Pen(Axis.GridMinor.Color), MajorPen As New Pen(Axis.GridMajor.Color)
         If Axis.GridMinor.Visible Then
             For Value = Axis.Min To Axis.Max Step Axis.GridMinor.Spacing
-                G.DrawLine(New Pen(Axis.GridMinor.Color), TimeToX(Value), Plot.Top, TimeToX(Value), Plot.Bottom)
+                G.DrawLine(MinorPen, TimeToX(Value), Plot.Top, TimeToX(Value), Plot.Bottom)
             Next
         End If
         Dim Far As New StringFormat() With {.Alignment = StringAlignment.Far, .LineAlignment = StringAlignment.Center}
         For Each Label In Axis.ValueLabels
             Dim X = TimeToX(Label.Key)
-            If Axis.GridMajor.Visible Then G.DrawLine(New Pen(Axis.GridMajor.Color), X, Plot.Top, X, Plot.Bottom)
+            If Axis.GridMajor.Visible Then G.DrawLine(MajorPen, X, Plot.Top, X, Plot.Bottom)
             G.TranslateTransform(X, Plot.Bottom + 8)
             G.RotateTransform(-CInt(Axis.Rotation))
             G.DrawString(Label.Value, Font, Brushes.Black, 0, 0, Far)

@@ -1,5 +1,3 @@
-Imports C1.Win.C1Chart
-
 Public Class FormOccupancyChartTests
 
     'Bookings for two rooms over two days, the last day's stored first: the form must get them earliest first
@@ -42,7 +40,7 @@ Public Class FormOccupancyChartTests
     <Fact>
     Public Sub LoadDrawsOneRowPerRoomOverTheBookedDays()
         Using Form = ShowForm()
-            Dim Chart = CType(Form.Controls(0), C1Chart)
+            Dim Chart = CType(Form.Controls(0), C1.Win.C1Chart.C1Chart)
             Assert.Equal({"Palm Beach", "Whale Beach"}, Chart.ChartGroups.Group0.ChartData.SeriesList.Select(Function(s) s.Label))
             Dim Axis = Chart.ChartArea.AxisY
             Assert.Equal(#12/16/2026 8:00:00 AM#.ToOADate(), Axis.Min)
@@ -55,7 +53,7 @@ Public Class FormOccupancyChartTests
     <Fact>
     Public Sub TooltipShowsTheBookingUnderThePointerAndNothingElsewhere()
         Using Form = ShowForm()
-            Dim Chart = CType(Form.Controls(0), C1Chart)
+            Dim Chart = CType(Form.Controls(0), C1.Win.C1Chart.C1Chart)
             Dim Shown As String = Nothing
             AddHandler Chart.ShowTooltip, Sub(sender, e) Shown = e.TooltipText
             Dim PointTo = Function(At As Point) As String
@@ -71,7 +69,7 @@ Public Class FormOccupancyChartTests
             Dim OnBar = Enumerable.Range(0, Chart.Width * Chart.Height).Select(Function(i) New Point(i Mod Chart.Width, i \ Chart.Width)).First(
                 Function(p)
                     Dim si = -1, di = -1, oi = 0
-                    Return Chart.ChartGroups.Group0.CoordToDataIndex(p.X, p.Y, CoordinateFocusEnum.XandYCoord, si, di, oi) AndAlso si = 0 AndAlso di = 0
+                    Return Chart.ChartGroups.Group0.CoordToDataIndex(p.X, p.Y, C1.Win.C1Chart.CoordinateFocusEnum.XandYCoord, si, di, oi) AndAlso si = 0 AndAlso di = 0
                 End Function)
             Assert.Equal("Room: Palm Beach" & vbCrLf & "Client: Cy Dunn" & vbCrLf & "User: Kim" & vbCrLf & "From: 09:00 AM - To: 10:30 AM",
                          PointTo(OnBar + New Size(2, 2)))
