@@ -38,6 +38,9 @@ Public Class FormOccupancyChart
         C1ChartRoomOccupancy.ChartArea.Inverted = True 'To ensure that Y axis has time and flow left to right 
         C1ChartRoomOccupancy.ChartArea.AxisX.Reversed = True 'This is only necessary if saucer has other than 0 angle
 
+        'No bookings: there are no days to put on the time axis, so the chart stays empty
+        If SalonAndSpaDb2DataSet.tblRoomOccupancy.Count = 0 Then Exit Sub
+
         Dim FirstDt As New DateTime(SalonAndSpaDb2DataSet.tblRoomOccupancy.First.StartTime.Year,
                                       SalonAndSpaDb2DataSet.tblRoomOccupancy.First.StartTime.Month,
                                       SalonAndSpaDb2DataSet.tblRoomOccupancy.First.StartTime.Day, 8, 0, 0)

@@ -6,8 +6,8 @@ Public Class FormOccupancyChartTests
         New Object() {"Whale Beach", "Bo Chan", "Sam", #12/16/2026 11:00:00 AM#, #12/16/2026 12:30:00 PM#},
         New Object() {"Palm Beach", "Cy Dunn", "Kim", #12/16/2026 9:00:00 AM#, #12/16/2026 10:30:00 AM#}}
 
-    'Makes a database from the shipped schema in a new data directory and shows the form, which loads it
-    Private Shared Function ShowForm() As FormOccupancyChart
+    'Makes a database of these bookings from the shipped schema in a new data directory and shows the form, which loads it
+    Private Shared Function ShowForm(Rows As Object()()) As FormOccupancyChart
         Dim Folder = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(Folder)
         AppDomain.CurrentDomain.SetData("DataDirectory", Folder)
@@ -20,7 +20,7 @@ Public Class FormOccupancyChartTests
             Command.CommandText = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SalonAndSpaDb2.sql"))
             Command.ExecuteNonQuery()
             Command.CommandText = "INSERT INTO tblRoomOccupancy (RoomName, ClientName, UserName, StartTime, EndTime) VALUES (@p0, @p1, @p2, @p3, @p4)"
-            For Each Booking In Bookings
+            For Each Booking In Rows
                 Command.Parameters.Clear()
                 For i = 0 To Booking.Length - 1
                     Dim Parameter = Command.CreateParameter()
@@ -39,7 +39,7 @@ Public Class FormOccupancyChartTests
 
     <Fact>
     Public Sub LoadDrawsOneRowPerRoomOverTheBookedDays()
-        Using Form = ShowForm()
+        Using Form = ShowForm(Bookings)
             Dim Chart = CType(Form.Controls(0), C1.Win.C1Chart.C1Chart)
             Assert.Equal({"Palm Beach", "Whale Beach"}, Chart.ChartGroups.Group0.ChartData.SeriesList.Select(Function(s) s.Label))
             Dim Axis = Chart.ChartArea.AxisY
@@ -51,8 +51,16 @@ Public Class FormOccupancyChartTests
     End Sub
 
     <Fact>
+    Public Sub LoadWithNoBookingsShowsAnEmptyChart()
+        Using Form = ShowForm({})
+            Assert.True(Form.Visible)
+            Assert.Empty(CType(Form.Controls(0), C1.Win.C1Chart.C1Chart).ChartGroups.Group0.ChartData.SeriesList)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TooltipShowsTheBookingUnderThePointerAndNothingElsewhere()
-        Using Form = ShowForm()
+        Using Form = ShowForm(Bookings)
             Dim Chart = CType(Form.Controls(0), C1.Win.C1Chart.C1Chart)
             Dim Shown As String = Nothing
             AddHandler Chart.ShowTooltip, Sub(sender, e) Shown = e.TooltipText
