@@ -27,11 +27,11 @@ Public Class FormOccupancyChart
             Dim seriesStackedBar = G0.ChartData.SeriesList.AddNewSeries()
             seriesStackedBar.Label = Group.Key.RoomName
             'Create arrays of start and end times
-            Dim rA = Group.Select(Function(row) row.StartTime).ToArray()
-            Dim r2A = Group.Select(Function(row) row.EndTime).ToArray()
+            Dim StartTimes = Group.Select(Function(row) row.StartTime).ToArray()
+            Dim EndTimes = Group.Select(Function(row) row.EndTime).ToArray()
             'Copy arrays into a series
-            seriesStackedBar.Y.CopyDataIn(rA)
-            seriesStackedBar.Y1.CopyDataIn(r2A)
+            seriesStackedBar.Y.CopyDataIn(StartTimes)
+            seriesStackedBar.Y1.CopyDataIn(EndTimes)
         Next
 
         'To ensure that Y axis has time and vertical bars 
